@@ -3,7 +3,6 @@ using System.ComponentModel;
 using System.Data;
 using System.Diagnostics;
 using System.Runtime.Serialization;
-using Microsoft.VisualBasic.CompilerServices;
 
 namespace WindowsApplication2
 {
@@ -24,7 +23,7 @@ namespace WindowsApplication2
 
         protected Customerds1(SerializationInfo info, StreamingContext context)
         {
-            var strSchema = Conversions.ToString(info.GetValue("XmlSchema", typeof(string)));
+            var strSchema = (string)info.GetValue("XmlSchema", typeof(string));
             if (strSchema != null)
             {
                 var ds = new DataSet();
@@ -158,7 +157,7 @@ namespace WindowsApplication2
                     CaseSensitive = table.CaseSensitive;
                 if (table.Locale.ToString() != table.DataSet.Locale.ToString())
                     Locale = table.Locale;
-                if (Conversions.ToString(table.Namespace) != Conversions.ToString(table.DataSet.Namespace))
+                if (table.Namespace != table.DataSet.Namespace)
                     Namespace = table.Namespace;
                 Prefix = table.Prefix;
                 MinimumCapacity = table.MinimumCapacity;
@@ -410,12 +409,10 @@ namespace WindowsApplication2
                 {
                     try
                     {
-                        return Conversions.ToString(this[tablelamesa1.CustomerIDColumn]);
+                        return (string)this[tablelamesa1.CustomerIDColumn];
                     }
-                    catch (InvalidCastException ex)
+                    catch (InvalidCastException e)
                     {
-                        ProjectData.SetProjectError(ex);
-                        var e = (InvalidCastException)ex;
                         throw new StrongTypingException("Cannot get value because it is DBNull.", e);
                     }
                 }
@@ -431,12 +428,10 @@ namespace WindowsApplication2
                 {
                     try
                     {
-                        return Conversions.ToString(this[tablelamesa1.FirstNameColumn]);
+                        return (string)this[tablelamesa1.FirstNameColumn];
                     }
-                    catch (InvalidCastException ex)
+                    catch (InvalidCastException e)
                     {
-                        ProjectData.SetProjectError(ex);
-                        var e = (InvalidCastException)ex;
                         throw new StrongTypingException("Cannot get value because it is DBNull.", e);
                     }
                 }
@@ -452,12 +447,10 @@ namespace WindowsApplication2
                 {
                     try
                     {
-                        return Conversions.ToString(this[tablelamesa1.LastNameColumn]);
+                        return (string)this[tablelamesa1.LastNameColumn];
                     }
-                    catch (InvalidCastException ex)
+                    catch (InvalidCastException e)
                     {
-                        ProjectData.SetProjectError(ex);
-                        var e = (InvalidCastException)ex;
                         throw new StrongTypingException("Cannot get value because it is DBNull.", e);
                     }
                 }
@@ -473,12 +466,10 @@ namespace WindowsApplication2
                 {
                     try
                     {
-                        return Conversions.ToString(this[tablelamesa1.AddressColumn]);
+                        return (string)this[tablelamesa1.AddressColumn];
                     }
-                    catch (InvalidCastException ex)
+                    catch (InvalidCastException e)
                     {
-                        ProjectData.SetProjectError(ex);
-                        var e = (InvalidCastException)ex;
                         throw new StrongTypingException("Cannot get value because it is DBNull.", e);
                     }
                 }
@@ -494,12 +485,10 @@ namespace WindowsApplication2
                 {
                     try
                     {
-                        return Conversions.ToString(this[tablelamesa1.CityColumn]);
+                        return (string)this[tablelamesa1.CityColumn];
                     }
-                    catch (InvalidCastException ex)
+                    catch (InvalidCastException e)
                     {
-                        ProjectData.SetProjectError(ex);
-                        var e = (InvalidCastException)ex;
                         throw new StrongTypingException("Cannot get value because it is DBNull.", e);
                     }
                 }
@@ -515,12 +504,10 @@ namespace WindowsApplication2
                 {
                     try
                     {
-                        return Conversions.ToString(this[tablelamesa1.PhoneColumn]);
+                        return (string)this[tablelamesa1.PhoneColumn];
                     }
-                    catch (InvalidCastException ex)
+                    catch (InvalidCastException e)
                     {
-                        ProjectData.SetProjectError(ex);
-                        var e = (InvalidCastException)ex;
                         throw new StrongTypingException("Cannot get value because it is DBNull.", e);
                     }
                 }
@@ -536,12 +523,10 @@ namespace WindowsApplication2
                 {
                     try
                     {
-                        return Conversions.ToString(this[tablelamesa1.EmailColumn]);
+                        return (string)this[tablelamesa1.EmailColumn];
                     }
-                    catch (InvalidCastException ex)
+                    catch (InvalidCastException e)
                     {
-                        ProjectData.SetProjectError(ex);
-                        var e = (InvalidCastException)ex;
                         throw new StrongTypingException("Cannot get value because it is DBNull.", e);
                     }
                 }
