@@ -133,10 +133,10 @@ namespace WindowsApplication2
         [DebuggerStepThrough()]
         public class lamesa1DataTable : DataTable, System.Collections.IEnumerable
         {
-            private event lamesa1RowChangeEventHandler lamesa1RowChangedEvent;
-            private event lamesa1RowChangeEventHandler lamesa1RowChangingEvent;
-            private event lamesa1RowChangeEventHandler lamesa1RowDeletedEvent;
-            private event lamesa1RowChangeEventHandler lamesa1RowDeletingEvent;
+            public event lamesa1RowChangeEventHandler lamesa1RowChanged;
+            public event lamesa1RowChangeEventHandler lamesa1RowChanging;
+            public event lamesa1RowChangeEventHandler lamesa1RowDeleted;
+            public event lamesa1RowChangeEventHandler lamesa1RowDeleting;
 
             private DataColumn columnCustomerID;
             private DataColumn columnFirstName;
@@ -237,54 +237,6 @@ namespace WindowsApplication2
                 }
             }
 
-            public event lamesa1RowChangeEventHandler lamesa1RowChanged
-            {
-                add
-                {
-                    lamesa1RowChangedEvent = (lamesa1RowChangeEventHandler)System.Delegate.Combine(lamesa1RowChangedEvent, value);
-                }
-                remove
-                {
-                    lamesa1RowChangedEvent = (lamesa1RowChangeEventHandler)System.Delegate.Remove(lamesa1RowChangedEvent, value);
-                }
-            }
-
-            public event lamesa1RowChangeEventHandler lamesa1RowChanging
-            {
-                add
-                {
-                    lamesa1RowChangingEvent = (lamesa1RowChangeEventHandler)System.Delegate.Combine(lamesa1RowChangingEvent, value);
-                }
-                remove
-                {
-                    lamesa1RowChangingEvent = (lamesa1RowChangeEventHandler)System.Delegate.Remove(lamesa1RowChangingEvent, value);
-                }
-            }
-
-            public event lamesa1RowChangeEventHandler lamesa1RowDeleted
-            {
-                add
-                {
-                    lamesa1RowDeletedEvent = (lamesa1RowChangeEventHandler)System.Delegate.Combine(lamesa1RowDeletedEvent, value);
-                }
-                remove
-                {
-                    lamesa1RowDeletedEvent = (lamesa1RowChangeEventHandler)System.Delegate.Remove(lamesa1RowDeletedEvent, value);
-                }
-            }
-
-            public event lamesa1RowChangeEventHandler lamesa1RowDeleting
-            {
-                add
-                {
-                    lamesa1RowDeletingEvent = (lamesa1RowChangeEventHandler)System.Delegate.Combine(lamesa1RowDeletingEvent, value);
-                }
-                remove
-                {
-                    lamesa1RowDeletingEvent = (lamesa1RowChangeEventHandler)System.Delegate.Remove(lamesa1RowDeletingEvent, value);
-                }
-            }
-
             public void Addlamesa1Row(lamesa1Row row)
             {
                 Rows.Add(row);
@@ -362,29 +314,29 @@ namespace WindowsApplication2
             protected override void OnRowChanged(DataRowChangeEventArgs e)
             {
                 base.OnRowChanged(e);
-                if (this.lamesa1RowChangedEvent != null)
-                    this.lamesa1RowChangedEvent(this, new lamesa1RowChangeEvent((lamesa1Row)e.Row, e.Action));
+                if (this.lamesa1RowChanged != null)
+                    this.lamesa1RowChanged(this, new lamesa1RowChangeEvent((lamesa1Row)e.Row, e.Action));
             }
 
             protected override void OnRowChanging(DataRowChangeEventArgs e)
             {
                 base.OnRowChanging(e);
-                if (this.lamesa1RowChangingEvent != null)
-                    this.lamesa1RowChangingEvent(this, new lamesa1RowChangeEvent((lamesa1Row)e.Row, e.Action));
+                if (this.lamesa1RowChanging != null)
+                    this.lamesa1RowChanging(this, new lamesa1RowChangeEvent((lamesa1Row)e.Row, e.Action));
             }
 
             protected override void OnRowDeleted(DataRowChangeEventArgs e)
             {
                 base.OnRowDeleted(e);
-                if (this.lamesa1RowDeletedEvent != null)
-                    this.lamesa1RowDeletedEvent(this, new lamesa1RowChangeEvent((lamesa1Row)e.Row, e.Action));
+                if (this.lamesa1RowDeleted != null)
+                    this.lamesa1RowDeleted(this, new lamesa1RowChangeEvent((lamesa1Row)e.Row, e.Action));
             }
 
             protected override void OnRowDeleting(DataRowChangeEventArgs e)
             {
                 base.OnRowDeleting(e);
-                if (this.lamesa1RowDeletingEvent != null)
-                    this.lamesa1RowDeletingEvent(this, new lamesa1RowChangeEvent((lamesa1Row)e.Row, e.Action));
+                if (this.lamesa1RowDeleting != null)
+                    this.lamesa1RowDeleting(this, new lamesa1RowChangeEvent((lamesa1Row)e.Row, e.Action));
             }
 
             public void Removelamesa1Row(lamesa1Row row)
