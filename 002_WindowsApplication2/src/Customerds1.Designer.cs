@@ -16,9 +16,9 @@ namespace WindowsApplication2
         public Customerds1()
         {
             InitClass();
-            var _schemaChangedHandler1 = new CollectionChangeEventHandler(this.SchemaChanged);
-            Tables.CollectionChanged += _schemaChangedHandler1;
-            Relations.CollectionChanged += _schemaChangedHandler1;
+            var schemaChangedHandler = new CollectionChangeEventHandler(this.SchemaChanged);
+            Tables.CollectionChanged += schemaChangedHandler;
+            Relations.CollectionChanged += schemaChangedHandler;
         }
 
         protected Customerds1(SerializationInfo info, StreamingContext context)
@@ -43,9 +43,9 @@ namespace WindowsApplication2
                 InitClass();
 
             GetSerializationData(info, context);
-            var _schemaChangedHandler1 = new CollectionChangeEventHandler(this.SchemaChanged);
-            Tables.CollectionChanged += _schemaChangedHandler1;
-            Relations.CollectionChanged += _schemaChangedHandler1;
+            var schemaChangedHandler = new CollectionChangeEventHandler(this.SchemaChanged);
+            Tables.CollectionChanged += schemaChangedHandler;
+            Relations.CollectionChanged += schemaChangedHandler;
         }
 
         [Browsable(false)]
@@ -244,10 +244,10 @@ namespace WindowsApplication2
 
             public lamesa1Row Addlamesa1Row(string CustomerID, string FirstName, string LastName, string Address, string City, string Phone, string Email)
             {
-                var row0 = (lamesa1Row)NewRow();
-                row0.ItemArray = new object[] { CustomerID, FirstName, LastName, Address, City, Phone, Email };
-                Rows.Add(row0);
-                return row0;
+                var rowlamesa1Row = (lamesa1Row)NewRow();
+                rowlamesa1Row.ItemArray = new object[] { CustomerID, FirstName, LastName, Address, City, Phone, Email };
+                Rows.Add(rowlamesa1Row);
+                return rowlamesa1Row;
             }
 
             public System.Collections.IEnumerator GetEnumerator()
