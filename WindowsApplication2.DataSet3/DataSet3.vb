@@ -26,12 +26,12 @@ Public Class DataSet3
         MyBase.New()
 
         ' Get the XmlSchema as a string.
-        Dim s As String = _
+        Dim strSchema As String = _
           CType(info.GetValue("XmlSchema", GetType(System.String)), String)
-        If s IsNot Nothing Then
+        If strSchema IsNot Nothing Then
             ' Create a dataset variable with the same schema as this dataset.
             Dim ds As New DataSet
-            ds.ReadXmlSchema(New System.Xml.XmlTextReader(New IO.StringReader(s)))
+            ds.ReadXmlSchema(New System.Xml.XmlTextReader(New IO.StringReader(strSchema)))
 
             ' Add the new dataset's tables, columns and constraints
             ' to this dataset.
